@@ -12,10 +12,11 @@ dotnet out/stub/SqlServer.dll "$port" "$db" src/schema.sql &
 stub=$!
 trap 'kill $stub' EXIT
 for _ in $(seq 100); do (echo >/dev/tcp/127.0.0.1/"$port") 2>/dev/null && break; sleep 0.2; done
-export GARVEBEX_CONN="Data Source=127.0.0.1,$port;User ID=garvebex;Password=garvebex"
+export MONO_IOMAP=all GARVEBEX_CONN="Data Source=127.0.0.1,$port;User ID=garvebex;Password=garvebex"
 if [ "${1:-}" = test ]; then
-    xvfb-run -a dotnet test tests
+    # A window manager makes the form the active window, which SendKeys (Enter moves on) needs.
+    xvfb-run -a sh -c 'matchbox-window-manager -use_titlebar no & dotnet test tests'
 else
     dotnet build example -o out/example -nologo -v q
-    MONO_IOMAP=all mono out/example/Example.exe "$GARVEBEX_CONN" "${2:-admin}" "${3:-1111}"
+    mono out/example/Example.exe "$GARVEBEX_CONN" "${2:-admin}" "${3:-1111}"
 fi

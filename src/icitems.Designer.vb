@@ -48,6 +48,7 @@ Partial Class icitems
         Me.Panel1 = New System.Windows.Forms.Panel()
         Me.cmdExt = New System.Windows.Forms.Button()
         Me.cmdRev = New System.Windows.Forms.Button()
+        Me.cmdDel = New System.Windows.Forms.Button()
         Me.cmdEdt = New System.Windows.Forms.Button()
         Me.cmdNew = New System.Windows.Forms.Button()
         Me.cmdSav = New System.Windows.Forms.Button()
@@ -293,6 +294,7 @@ Partial Class icitems
         Me.Panel1.BackColor = System.Drawing.Color.Lavender
         Me.Panel1.Controls.Add(Me.cmdExt)
         Me.Panel1.Controls.Add(Me.cmdRev)
+        Me.Panel1.Controls.Add(Me.cmdDel)
         Me.Panel1.Controls.Add(Me.cmdEdt)
         Me.Panel1.Controls.Add(Me.cmdNew)
         Me.Panel1.Controls.Add(Me.cmdSav)
@@ -328,6 +330,19 @@ Partial Class icitems
         Me.cmdRev.TextAlign = System.Drawing.ContentAlignment.BottomCenter
         Me.cmdRev.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageAboveText
         Me.cmdRev.UseVisualStyleBackColor = True
+        '
+        'cmdDel
+        '
+        Me.cmdDel.Image = CType(resources.GetObject("cmdDel.Image"), System.Drawing.Image)
+        Me.cmdDel.Location = New System.Drawing.Point(283, 6)
+        Me.cmdDel.Margin = New System.Windows.Forms.Padding(4, 5, 4, 5)
+        Me.cmdDel.Name = "cmdDel"
+        Me.cmdDel.Size = New System.Drawing.Size(66, 54)
+        Me.cmdDel.TabIndex = 2
+        Me.cmdDel.Text = "&Del"
+        Me.cmdDel.TextAlign = System.Drawing.ContentAlignment.BottomCenter
+        Me.cmdDel.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageAboveText
+        Me.cmdDel.UseVisualStyleBackColor = True
         '
         'cmdEdt
         '
@@ -809,6 +824,7 @@ Partial Class icitems
     Friend WithEvents Panel1 As System.Windows.Forms.Panel
     Friend WithEvents cmdExt As System.Windows.Forms.Button
     Friend WithEvents cmdRev As System.Windows.Forms.Button
+    Friend WithEvents cmdDel As System.Windows.Forms.Button
     Friend WithEvents cmdEdt As System.Windows.Forms.Button
     Friend WithEvents cmdNew As System.Windows.Forms.Button
     Friend WithEvents cmdSav As System.Windows.Forms.Button

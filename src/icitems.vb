@@ -238,12 +238,14 @@ Public Class icitems
         cmdEdt.Enabled = False
         cmdSav.Enabled = False
         cmdRev.Enabled = False
+        cmdDel.Enabled = False
         cmdExt.Enabled = True
         If AddMode = VariantType.Empty Then
             cmdNew.Enabled = AlowAdd
-            ' Edit needs both the edit right and a loaded record (CurRec 1, set by a grid
+            ' Edit and Delete need their right and a loaded record (CurRec 1, set by a grid
             ' double-click).
             cmdEdt.Enabled = AlowEdt And CurRec > 0
+            cmdDel.Enabled = AlowDel And CurRec > 0
             cmdSav.Enabled = False
             cmdRev.Enabled = False
             cmdExt.Enabled = True
@@ -359,9 +361,8 @@ Public Class icitems
             mQuery = mQuery + "(itemcode,itemnumber,iscancel,cancuser,cancdttm,entruser,entrdttm) "
             mQuery = mQuery & "values(" + CStr(Val(itemcode.Text)) + ","
             mQuery = mQuery & "" + CStr(Val(itemcode.Text)) + ","
-            ' The "hh" format is a 12-hour clock with no AM/PM marker, so 14:30 is written as
-            ' "2024/01/05 02:30"-style text with 02:30.
-            mQuery = mQuery & "0,'','','" + Replace(DLLModule.sUserId, "'", "''") + "','" & Format(Now, "yyyy/MM/dd hh:mm") & "'"
+            ' The stamp is on a 24-hour clock, so 14:30 is written as "2024/01/05 14:30".
+            mQuery = mQuery & "0,'','','" + Replace(DLLModule.sUserId, "'", "''") + "','" & Format(Now, "yyyy/MM/dd HH:mm") & "'"
             mQuery = mQuery & ")"
 
             mErrMessage = DBFunctions.exec_sql(DBFunctions.dsnCompType, DBFunctions.dsnCompStr, mQuery)
@@ -405,7 +406,7 @@ Public Class icitems
             End If
             mQuery = mQuery & "iscancel=0,cancuser='',cancdttm='',"
             mQuery = mQuery & "updtuser='" & Replace(DLLModule.sUserId, "'", "''") & "',"
-            mQuery = mQuery & "updtdttm='" & Format(Now, "yyyy/MM/dd hh:mm") & "' where itemcode=" + CStr(Val(itemcode.Text)) + " "
+            mQuery = mQuery & "updtdttm='" & Format(Now, "yyyy/MM/dd HH:mm") & "' where itemcode=" + CStr(Val(itemcode.Text)) + " "
 
             mErrMessage = DBFunctions.exec_sql(DBFunctions.dsnCompType, DBFunctions.dsnCompStr, mQuery)
 
@@ -547,7 +548,7 @@ Public Class icitems
             End If
         End If
     End Sub
-    Private Sub cmdDel_Click(sender As Object, e As EventArgs)
+    Private Sub cmdDel_Click(sender As Object, e As EventArgs) Handles cmdDel.Click
         Dim msg As Object
         Dim k As Integer
 
@@ -570,7 +571,7 @@ Public Class icitems
                 mErrMessage = ""
 
                 mQuery = "update ICItems set iscancel=1,cancuser='" + Replace(DLLModule.sUserId, "'", "''") + "',"
-                mQuery = mQuery + "cancdttm='" + Format(Now, "yyyyMMdd hhmm") + "' where itemcode=" + CStr(Val(itemcode.Text)) + " "
+                mQuery = mQuery + "cancdttm='" + Format(Now, "yyyyMMdd HHmm") + "' where itemcode=" + CStr(Val(itemcode.Text)) + " "
                 mErrMessage = DBFunctions.exec_sql(DBFunctions.dsnCompType, DBFunctions.dsnCompStr, mQuery)
                 If Len(Trim(mErrMessage)) > 0 Then
                     misErrors = misErrors + 1
