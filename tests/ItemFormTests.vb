@@ -56,7 +56,7 @@ Public Class ItemFormTests
     <Fact>
     Sub J3_DoubleClickLoadsTheStoredItem()
         AddItem(7, "STAPLER", cate:=2, brand:=2)
-        Sql("update icitems set saleprice=12.5,purcprice=10,staxpct=5,minstock=1,maxstock=9,reordlevel=3,pkngunit='KG',expirable=1,inactive=1,inactuser='ann',inactdttm='x' where itemcode=7")
+        Sql("update icitems set saleprice=@p0,purcprice=@p1,staxpct=@p2,minstock=@p3,maxstock=@p4,reordlevel=@p5,pkngunit=@p6,expirable=1,inactive=1,inactuser=@p7,inactdttm=@p8 where itemcode=7", 12.5, 10, 5, 1, 9, 3, "KG", "ann", "x")
         Open()
         Load(7)
         Dim expected As String() = {"7", "STAPLER", "12.5", "10", "5", "1", "9", "3", "KG", "STATIONERY", "IMPORTED", "ann", "x"}
@@ -163,9 +163,9 @@ Public Class ItemFormTests
     Sub J9_DeleteIsRefusedWhileInUseElseCancelsItemAndRates()
         AddItem(1, "USED")
         AddItem(2, "UNUSED")
-        Sql("insert into ictran (itemcode,iscancel) values (1,0)")
-        Sql("insert into ictran (itemcode,iscancel) values (2,1)")
-        Sql("insert into icitemrate (itemcode,iscancel) values (2,0)")
+        Sql("insert into ictran (itemcode,iscancel) values (@p0,@p1)", 1, 0)
+        Sql("insert into ictran (itemcode,iscancel) values (@p0,@p1)", 2, 1)
+        Sql("insert into icitemrate (itemcode,iscancel) values (@p0,@p1)", 2, 0)
         Open()
         Load(1)
         Click("cmdDel", "OK")
