@@ -10,7 +10,7 @@ dotnet build stubs/SqlServer -o out/stub -nologo -v q
 if [ "${1:-}" = test ]; then db=$(mktemp -u /tmp/garvebex-XXXXXX.db); else db=garvebex.db; fi
 dotnet out/stub/SqlServer.dll "$port" "$db" src/schema.sql &
 stub=$!
-trap 'kill $stub' EXIT
+trap 'kill $stub; [ "${1:-}" != test ] || rm -f "$db"' EXIT
 for _ in $(seq 100); do (echo >/dev/tcp/127.0.0.1/"$port") 2>/dev/null && break; sleep 0.2; done
 export MONO_IOMAP=all GARVEBEX_CONN="Data Source=127.0.0.1,$port;User ID=garvebex;Password=garvebex"
 if [ "${1:-}" = test ]; then
