@@ -50,8 +50,6 @@ Module SqlServer
                             Send(s, Execute(Encoding.Unicode.GetString(msg, HeadersLength(msg), msg.Length - HeadersLength(msg)), New List(Of KeyValuePair(Of String, Object))))
                         Case &H3 ' RPC: sp_executesql
                             Send(s, ExecuteRpc(msg))
-                        Case &H6 ' attention
-                            Send(s, Done(&H20, 0))
                     End Select
                 Loop
             Catch ex As IOException
@@ -139,7 +137,7 @@ Module SqlServer
         Return Execute(CStr(values(0).Value), values.Skip(2).ToList())
     End Function
 
-    ''' <summary>Reads one parameter's TYPE_INFO and value: integers, floats and nvarchar.</summary>
+    ''' <summary>Reads one parameter's TYPE_INFO and value: int, float and nvarchar.</summary>
     Function ReadValue(r As BinaryReader) As Object
         Dim type As Byte = r.ReadByte()
         Select Case type
@@ -147,9 +145,7 @@ Module SqlServer
                 r.ReadByte()
                 Select Case r.ReadByte()
                     Case 0 : Return DBNull.Value
-                    Case 1 : Return r.ReadByte()
-                    Case 2 : Return r.ReadInt16()
-                    Case 4 : Return If(type = &H26, CObj(r.ReadInt32()), CObj(r.ReadSingle()))
+                    Case 4 : Return r.ReadInt32()
                     Case Else : Return If(type = &H26, CObj(r.ReadInt64()), CObj(r.ReadDouble()))
                 End Select
             Case &HE7 ' NVARCHAR
