@@ -327,7 +327,7 @@ Public Class icitems
             LastNumb = 0
 
 
-            mQuery = "select max(isnull(itemnumber,0)) as itemnumber from icitems "
+            mQuery = "select max(isnull(itemnumber,0)) as itemnumber from icitems" + DLLModule.sYearTag + " "
             dt = DBFunctions.getdata(DBFunctions.dsnCompType, DBFunctions.dsnCompStr, mQuery)
             If dt.Rows.Count <= 0 Then
             Else
@@ -354,7 +354,7 @@ Public Class icitems
         mQuery = "itemcode=" + CStr(Val(itemcode.Text)) + " "
         ' The row is inserted with only its keys and audit fields. The single Update below then
         ' fills every other column, so adding and editing share one code path.
-        If DBFunctions.check_tranexist(DBFunctions.dsnCompType, DBFunctions.dsnCompStr, "icitems", mQuery) = True Then
+        If DBFunctions.check_tranexist(DBFunctions.dsnCompType, DBFunctions.dsnCompStr, "icitems" + DLLModule.sYearTag + "", mQuery) = True Then
         Else
 
             mQuery = "Insert Into icitems" + DLLModule.sYearTag + ""
@@ -570,7 +570,7 @@ Public Class icitems
                 misErrors = VariantType.Empty
                 mErrMessage = ""
 
-                mQuery = "update ICItems set iscancel=1,cancuser='" + Replace(DLLModule.sUserId, "'", "''") + "',"
+                mQuery = "update ICItems" + DLLModule.sYearTag + " set iscancel=1,cancuser='" + Replace(DLLModule.sUserId, "'", "''") + "',"
                 mQuery = mQuery + "cancdttm='" + Format(Now, "yyyyMMdd HHmm") + "' where itemcode=" + CStr(Val(itemcode.Text)) + " "
                 mErrMessage = DBFunctions.exec_sql(DBFunctions.dsnCompType, DBFunctions.dsnCompStr, mQuery)
                 If Len(Trim(mErrMessage)) > 0 Then

@@ -45,8 +45,17 @@ Public Class FormHelpers
         Return dt
     End Function
 
-    Protected Sub AddItem(ByVal code As Integer, ByVal desc As String, Optional ByVal ctrl As String = "01", Optional ByVal cate As Integer = 1, Optional ByVal brand As Integer = 1, Optional ByVal cancelled As Integer = 0)
-        Sql("insert into icitems (itemcode,itemnumber,itemdesc,ctrlcode,catecode,brandcode,itemexpiry,iscancel) values (@p0,@p0,@p1,@p2,@p3,@p4,'NON-EXPIRABLE',@p5)", code, desc, ctrl, cate, brand, cancelled)
+    Protected Sub AddItem(ByVal code As Integer, ByVal desc As String, Optional ByVal ctrl As String = "01", Optional ByVal cate As Integer = 1, Optional ByVal brand As Integer = 1, Optional ByVal cancelled As Integer = 0, Optional ByVal table As String = "icitems")
+        Sql("insert into " + table + " (itemcode,itemnumber,itemdesc,ctrlcode,catecode,brandcode,itemexpiry,iscancel) values (@p0,@p0,@p1,@p2,@p3,@p4,'NON-EXPIRABLE',@p5)", code, desc, ctrl, cate, brand, cancelled)
+    End Sub
+
+    ''' <summary>Sets a year tag as the menu host does, with empty year tables of its own.</summary>
+    Protected Sub UseYearTag(ByVal tag As String)
+        DLLModule.sYearTag = tag
+        For Each table In {"icitems", "ictran", "icitemrate"}
+            Sql("drop table if exists " + table + tag)
+            Sql("create table " + table + tag + " as select * from " + table + " where 0")
+        Next
     End Sub
 
     Protected Function Open(Optional ByVal access As String = "1111") As icitems

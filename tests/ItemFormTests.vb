@@ -83,6 +83,16 @@ Public Class ItemFormTests
         Assert.StartsWith(Stamp(), r("entrdttm"))
         Assert.True(C("itemdesc").ReadOnly)
         Assert.Equal({41L, 42L}, GridCodes())
+        ' With a year tag, the next code comes from the tagged table.
+        UseYearTag("2024")
+        AddItem(50, "TAGGED ITEM", table:="icitems2024")
+        Open()
+        Click("cmdNew")
+        C("itemdesc").Text = "NEXT YEAR ITEM"
+        Pick("catedesc", "GENERAL")
+        Pick("branddesc", "LOCAL")
+        Click("cmdSav")
+        Assert.Equal({50L, 51L}, GridCodes())
     End Sub
 
     <Fact>
@@ -97,6 +107,15 @@ Public Class ItemFormTests
         Assert.Equal({"NEW NAME", "tester"}, {Row(5)("itemdesc"), Row(5)("updtuser")})
         Assert.StartsWith(Stamp(), Row(5)("updtdttm"))
         Assert.Equal("NEW NAME", Grid()(0)("itemdesc"))
+        ' With a year tag, an item that only the tagged table holds is updated, not inserted again.
+        UseYearTag("2024")
+        AddItem(6, "TAGGED NAME", table:="icitems2024")
+        Open()
+        Load(6)
+        Click("cmdEdt")
+        C("itemdesc").Text = "RENAMED"
+        Click("cmdSav")
+        Assert.Equal({"RENAMED"}, Sql("select itemdesc from icitems2024").Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))))
     End Sub
 
     <Fact>
@@ -180,6 +199,13 @@ Public Class ItemFormTests
         Assert.StartsWith(Format(Now, "yyyyMMdd HH"), Row(2)("cancdttm"))
         Click("Find_Now")
         Assert.Equal({1L}, GridCodes())
+        ' With a year tag, the item is cancelled in the tagged table.
+        UseYearTag("2024")
+        AddItem(3, "TAGGED", table:="icitems2024")
+        Open()
+        Load(3)
+        Click("cmdDel", "Yes", "OK")
+        Assert.Equal("1", CStr(Sql("select iscancel from icitems2024").Rows(0)(0)))
     End Sub
 
     <Fact>
