@@ -217,7 +217,7 @@ Public Class ItemFormTests
         menu.Items("ExitToolStripMenuItem").PerformClick()
         Assert.True(f.IsDisposed)
         menu = Open().Controls("MenuStrip")
-        CType(menu.Items("GeneralLedgerToolStripMenuItem"), ToolStripMenuItem).DropDownItems("ExitToolStripMenuItem2").PerformClick()
+        CType(menu.Items("FileToolStripMenuItem"), ToolStripMenuItem).DropDownItems("ExitToolStripMenuItem2").PerformClick()
         Assert.True(f.IsDisposed)
     End Sub
 
