@@ -28,7 +28,6 @@ Public Class icitems
     Dim AlowPrnt As Boolean
     Dim CondTop As String = ""
     Dim mpictchanged As Integer = 0
-    Dim DataGridView1 As Object
 
     Protected Overrides Function ProcessCmdKey(ByRef msg As System.Windows.Forms.Message, ByVal keyData As System.Windows.Forms.Keys) As Boolean
         ' The key comes from WParam, so modifier keys are not part of it. Shift+Enter is handled
@@ -39,7 +38,7 @@ Public Class icitems
         Select Case KeyCode
             Case Keys.Enter
                 Dim ctrlname As String
-                ctrlname = Me.ActiveControl.GetType.Name.Trim.ToString
+                ctrlname = Me.ActiveControl.GetType.Name.Trim
                 ctrlname = ctrlname.ToUpper
 
                 ' Enter moves focus to the next control like Tab, but only for these control
@@ -274,10 +273,6 @@ Public Class icitems
         Dim LastNumb As Double
         Dim mSuccess As Boolean
         Dim dt As DataTable
-        Dim lErrors As VariantType
-        Dim lEmpty As VariantType
-        Dim errmsg As VariantType
-        Dim aEmpty As VariantType
 
         ' The codes are copied from the current combo selections before validation, so the checks
         ' and the Update see what is on screen. Val turns a missing selection into 0.
@@ -295,24 +290,24 @@ Public Class icitems
         ' Each check runs only while no earlier check has failed, so at most one warning is shown
         ' per save.
         If misErrors <= 0 And Len(Trim(itemdesc.Text)) <= 0 Then
-            lErrors = MsgBox("Descripton not properly entered!", MsgBoxStyle.OkOnly, "WARNING")
+            MsgBox("Descripton not properly entered!", MsgBoxStyle.OkOnly, "WARNING")
             misErrors = misErrors + 1
         End If
         If misErrors <= 0 And Len(Trim(ctrlcode.Text)) <= 0 Then
-            errmsg = MsgBox("Control must be selected!", MsgBoxStyle.OkOnly, "WARNING")
+            MsgBox("Control must be selected!", MsgBoxStyle.OkOnly, "WARNING")
             misErrors = misErrors + 1
         End If
         If misErrors <= 0 And Len(Trim(pkngunit.Text)) <= 0 Then
-            lErrors = MsgBox("Invalid Unit of Item is defined!", MsgBoxStyle.OkOnly, "WARNING")
+            MsgBox("Invalid Unit of Item is defined!", MsgBoxStyle.OkOnly, "WARNING")
             misErrors = misErrors + 1
         End If
         If misErrors <= 0 And Len(Trim(catedesc.Text)) <= 0 Then
-            aEmpty = MsgBox("Category must be selected!", MsgBoxStyle.OkOnly, "WARNING")
+            MsgBox("Category must be selected!", MsgBoxStyle.OkOnly, "WARNING")
             misErrors = misErrors + 1
         End If
 
         If misErrors <= 0 And Len(Trim(branddesc.Text)) <= 0 Then
-            lEmpty = MsgBox("Brand must be selected!", MsgBoxStyle.OkOnly, "WARNING")
+            MsgBox("Brand must be selected!", MsgBoxStyle.OkOnly, "WARNING")
             misErrors = misErrors + 1
         End If
 
@@ -344,7 +339,7 @@ Public Class icitems
             Exit Sub
         End If
         If misErrors <= 0 And Val(itemcode.Text) <= 0 Then
-            lEmpty = MsgBox("Invalid Item Code, please enter it properly", MsgBoxStyle.OkOnly, "WARNING")
+            MsgBox("Invalid Item Code, please enter it properly", MsgBoxStyle.OkOnly, "WARNING")
             misErrors = misErrors + 1
         End If
         If misErrors > 0 Then
@@ -554,7 +549,6 @@ Public Class icitems
 
         If AddMode = VariantType.Empty Then
             k = 0
-            k = 0
 
             mQuery = "itemcode=" + CStr(Val(itemcode.Text)) + " and (iscancel is null or iscancel<=0) "
             If DBFunctions.check_tranexist(DBFunctions.dsnCompType, DBFunctions.dsnCompStr, "ictran" + DLLModule.sYearTag + "", mQuery) = True Then
@@ -620,7 +614,6 @@ Public Class icitems
         CondTop = ""
         ' The search runs on every keystroke in any find box, so each change replaces the grid's
         ' data source.
-        dtFindHelpData = New DataTable("FindHelpData")
         dtFindHelpData = DBFunctions.getdata(DBFunctions.dsnCompType, DBFunctions.dsnCompStr, mFindQuery)
         GridFind.DataSource = dtFindHelpData.DefaultView()
         SetupGridFindView()
