@@ -1,4 +1,4 @@
-''' <summary>The jobs of the Chart of Items, one test each, then the rules they rest on.</summary>
+''' <summary>What the Chart of Items does, one test each, then the rules it rests on.</summary>
 Public Class ItemFormTests
     Inherits FormHelpers
 
@@ -11,7 +11,7 @@ Public Class ItemFormTests
     End Function
 
     <Fact>
-    Sub J1_OpenShowsTitleListsAndFirst50Items()
+    Sub OpenShowsTitleListsAndFirst50Items()
         For code As Integer = 1 To 55
             AddItem(code, "ITEM " & code)
         Next
@@ -29,7 +29,7 @@ Public Class ItemFormTests
     End Sub
 
     <Fact>
-    Sub J2_SearchFiltersOnEachKeystrokeAndFindNowRequeries()
+    Sub SearchFiltersOnEachKeystrokeAndFindNowRequeries()
         For code As Integer = 1 To 60
             AddItem(code, If(code = 13, "RED PEN", "ITEM " & code), cate:=If(code = 3, 2, 1), brand:=If(code = 4, 2, 1))
         Next
@@ -54,7 +54,7 @@ Public Class ItemFormTests
     End Sub
 
     <Fact>
-    Sub J3_DoubleClickLoadsTheStoredItem()
+    Sub DoubleClickLoadsTheStoredItem()
         AddItem(7, "STAPLER", cate:=2, brand:=2)
         Sql("update icitems set saleprice=@p0,purcprice=@p1,staxpct=@p2,minstock=@p3,maxstock=@p4,reordlevel=@p5,pkngunit=@p6,expirable=1,inactive=1,inactuser=@p7,inactdttm=@p8 where itemcode=7", 12.5, 10, 5, 1, 9, 3, "KG", "ann", "x")
         Open()
@@ -67,7 +67,7 @@ Public Class ItemFormTests
     End Sub
 
     <Fact>
-    Sub J4_NewItemGetsNextNumberAndIsInserted()
+    Sub NewItemGetsNextNumberAndIsInserted()
         AddItem(41, "OLD ITEM")
         Open()
         Click("cmdNew")
@@ -96,7 +96,7 @@ Public Class ItemFormTests
     End Sub
 
     <Fact>
-    Sub J5_EditUpdatesTheSameRow()
+    Sub EditUpdatesTheSameRow()
         AddItem(5, "OLD NAME")
         Open()
         Load(5)
@@ -119,7 +119,7 @@ Public Class ItemFormTests
     End Sub
 
     <Fact>
-    Sub J6_SaveWarnsOneMissingFieldAtATime()
+    Sub SaveWarnsOneMissingFieldAtATime()
         Open()
         Click("cmdNew")
         Click("cmdSav", "OK")
@@ -149,7 +149,7 @@ Public Class ItemFormTests
     End Sub
 
     <Fact>
-    Sub J7_CancelClearsAndWritesNothing()
+    Sub CancelClearsAndWritesNothing()
         Open()
         Click("cmdNew")
         C("itemdesc").Text = "NOT KEPT"
@@ -160,7 +160,7 @@ Public Class ItemFormTests
     End Sub
 
     <Fact>
-    Sub J8_InactiveStampsAndClearsUserAndTime()
+    Sub InactiveStampsAndClearsUserAndTime()
         AddItem(8, "ITEM")
         Open()
         Load(8)
@@ -179,7 +179,7 @@ Public Class ItemFormTests
     End Sub
 
     <Fact>
-    Sub J9_DeleteIsRefusedWhileInUseElseCancelsItemAndRates()
+    Sub DeleteIsRefusedWhileInUseElseCancelsItemAndRates()
         AddItem(1, "USED")
         AddItem(2, "UNUSED")
         Sql("insert into ictran (itemcode,iscancel) values (@p0,@p1)", 1, 0)
@@ -209,7 +209,7 @@ Public Class ItemFormTests
     End Sub
 
     <Fact>
-    Sub J10_ButtonAndBothExitMenusCloseTheForm()
+    Sub ButtonAndBothExitMenusCloseTheForm()
         Open()
         Click("cmdExt")
         Assert.True(f.IsDisposed)
@@ -222,7 +222,7 @@ Public Class ItemFormTests
     End Sub
 
     <Fact>
-    Sub J11_EnterMovesOnFromTextBoxesAndCombosButClicksButtons()
+    Sub EnterMovesOnFromTextBoxesAndCombosButClicksButtons()
         Dim focused As New List(Of String)
         ' SendKeys, by which the form moves on, works inside Application.Run's message loop: the
         ' steps run there, one a timer tick.
@@ -242,7 +242,7 @@ Public Class ItemFormTests
     End Sub
 
     <Fact>
-    Sub J12_ExpirableIsSavedAsFlagAndText()
+    Sub ExpirableIsSavedAsFlagAndText()
         AddItem(3, "MILK")
         Open()
         Load(3)
